@@ -1,0 +1,6 @@
+''' <summary>
+''' Help window: tells what the program needs and does.
+''' </summary>
+Public Class helpForm
+
+End Class
