@@ -15,7 +15,7 @@ Public Class Main
 
 
     Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        msIniFilename = Mid(Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase) & "\HS2_2_HS3_ref_map.ini", 7)
+        msIniFilename = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\HS2_2_HS3_ref_map.ini"
         If Not File.Exists(msIniFilename) Then
             MsgBox("Can't find HS2_2_HS3_ref_map.ini!" & vbNewLine & vbNewLine & _
                 "Please put the file in the same folder as this program. The file is needed for the program to work. See help.", MsgBoxStyle.Critical, "Can't find HS2_2_HS3_ref_map.ini")
