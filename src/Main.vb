@@ -72,7 +72,7 @@ Public Class Main
         miNotFound = 0
         ProssessProjectFile = False
         Try
-            openXMLFile(XMLFile)
+            If Not openXMLFile(XMLFile) Then Exit Function
 
             ' The IP address is only replaced when the box is filled; otherwise the project keeps
             ' its own.

@@ -55,4 +55,27 @@ Public Class MainTests
 
         Assert.Contains("<DefaultIPAddress>192.0.2.10</DefaultIPAddress>", sSaved)
     End Sub
+
+    <Fact>
+    Public Sub FileThatIsNotXmlStopsAfterOneMessage()
+        Dim sFolder As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(sFolder)
+        File.WriteAllText(Path.Combine(sFolder, "house.xml"), "<Project>")
+        Dim iMessages As Integer = 0
+
+        Using form As New Main, timer As New Timer With {.Interval = 200}
+            ' Closes each message box the conversion shows, and counts it.
+            AddHandler timer.Tick, Sub()
+                                       For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f IsNot form).ToList()
+                                           box.Close()
+                                           iMessages += 1
+                                       Next
+                                   End Sub
+            form.Show()
+            timer.Start()
+            Assert.False(form.ProssessProjectFile(Path.Combine(sFolder, "house.xml")))
+        End Using
+        Assert.Equal(1, iMessages)
+        Assert.False(File.Exists(Path.Combine(sFolder, "house_HS3.xml")))
+    End Sub
 End Class
