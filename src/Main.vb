@@ -82,7 +82,7 @@ Public Class Main
 
             ' For example "C:\p\proj.xml" becomes "C:\p\proj_HS3.xml"; the dropped file is never
             ' overwritten.
-            Dim sTarget As String = [IO].Path.GetDirectoryName(XMLFile) & "\" & [IO].Path.GetFileNameWithoutExtension(XMLFile) & "_HS3" & [IO].Path.GetExtension(XMLFile)
+            Dim sTarget As String = Path.GetDirectoryName(XMLFile) & "\" & Path.GetFileNameWithoutExtension(XMLFile) & "_HS3" & Path.GetExtension(XMLFile)
 
             If saveXMLFile(sTarget) Then ProssessProjectFile = True
         Catch e As Exception
